@@ -1,0 +1,4 @@
+Partial Class frmGenerateBook
+    Inherits System.Windows.Forms.Form
+
+End Class
