@@ -292,9 +292,9 @@ Public Class arBook
     End Sub
 
     Private Sub arBook_PageStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.PageStart
-        ' Margins are swapped whenever PageNumber plus one is even; otherwise the saved margins
-        ' are restored, so every page sets both sides explicitly.
-        If My.Settings.PageFlipEvenPageMargins And (Me.PageNumber + 1) Mod 2 = 0 Then
+        ' Margins are swapped on even pages; otherwise the saved margins are restored, so every
+        ' page sets both sides explicitly.
+        If My.Settings.PageFlipEvenPageMargins And Me.PageNumber Mod 2 = 0 Then
             Me.PageSettings.Margins.Left = My.Settings.PageMarginRight
             Me.PageSettings.Margins.Right = My.Settings.PageMarginLeft
         Else
