@@ -515,7 +515,7 @@ Public Class frmMAIN
         ' stale because losing a disc can change a song's versions list.
         ugTitles.DeleteSelectedRows()
         VersionsCalculated = False
-        Me.lblTotal.Text = dtFiles.Count.ToString
+        Me.lblTotal.Text = ugTitles.Rows.Count.ToString
 
     End Sub
 
@@ -550,6 +550,8 @@ Public Class frmMAIN
 
         ugTitles.ResumeSummaryUpdates(True)
         ugTitles.ResumeLayout()
+        VersionsCalculated = False
+        Me.lblTotal.Text = ugTitles.Rows.Count.ToString
 
         panelProgress.Hide()
         Me.Cursor = Cursors.Default

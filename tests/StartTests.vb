@@ -53,8 +53,7 @@ Public Class StartTests
 
         f.cmdSortTAD.PerformClick()
         f.Close()
-        My.Settings.Reload()
-        Assert.Equal("Title, Artist, DiscID", My.Settings.GridSortFilter)
-        Assert.False(My.Settings.WindowMaximized)
+        Assert.Equal("Title, Artist, DiscID", SavedSetting("GridSortFilter"))
+        Assert.Equal("False", SavedSetting("WindowMaximized"))
     End Sub
 End Class

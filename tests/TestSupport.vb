@@ -36,6 +36,7 @@ Public Module TestSupport
             If p.Attributes.ContainsKey(GetType(Configuration.UserScopedSettingAttribute)) Then My.Settings(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
         Next
         My.Settings.SettingsUpgraded = True
+        My.Settings.Save()
         dtFiles = New dsFiles.FilesDataTable
         colBadFiles.Clear()
         Cancelled = False
@@ -46,11 +47,17 @@ Public Module TestSupport
         GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(My.Application, New ObjectModel.ReadOnlyCollection(Of String)(args))
     End Sub
 
+    ''' <summary>
+    ''' Disposes the dialogs answered, the open forms and the main window, in that order, so that no
+    ''' dialog is left for a finalizer to dispose after its owner.
+    ''' </summary>
     Public Sub CloseMain()
         pending.Clear()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
+        Dim main = CType(My.Forms.GetType.GetField("m_frmMAIN").GetValue(My.Forms), Form)
+        For Each f As Form In handled.Concat(Application.OpenForms.Cast(Of Form)).Concat({main}).ToList()
+            If f IsNot Nothing Then f.Dispose()
         Next
+        handled.Clear()
         My.Forms.frmMAIN = Nothing
     End Sub
 
@@ -72,7 +79,7 @@ Public Module TestSupport
             If p Is Nothing Then Continue For
             pending.Remove(p)
             handled.Add(f)
-            p.Item2.Invoke(f)
+            f.BeginInvoke(p.Item2, f)
             Exit For
         Next
     End Sub
@@ -110,6 +117,12 @@ Public Module TestSupport
                                     CType(field("openSaveButton"), Button).PerformClick()
                                 End Sub)
     End Sub
+
+    ''' <summary>The value of a user setting as the program last saved it.</summary>
+    Public Function SavedSetting(name As String) As String
+        Dim cfg = XDocument.Load(New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)).GetFiles("user.config", SearchOption.AllDirectories).OrderBy(Function(x) x.LastWriteTimeUtc).Last().FullName)
+        Return cfg...<setting>.Single(Function(e) e.@name = name).<value>.Value.Trim()
+    End Function
 
     Public Function TempDir() As String
         Dim d = Path.Combine(Path.GetTempPath(), "slg-test-" & Guid.NewGuid.ToString("N"))

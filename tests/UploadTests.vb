@@ -13,10 +13,10 @@ Public Class UploadTests
     End Sub
 
     ''' <summary>
-    ''' Opens a list of three songs, then the upload dialog, in which login runs with email and
-    ''' password, then act.
+    ''' Opens a list of three songs, answers the next message boxes with OK, then opens the upload
+    ''' dialog, logs in with email and password and runs act.
     ''' </summary>
-    Private Function OpenUpload(server As StandIn, email As String, password As String, act As Action(Of frmSLupload)) As frmMAIN
+    Private Sub Upload(server As StandIn, messageBoxes As Integer, email As String, password As String, act As Action(Of frmSLupload))
         Dim slg = Path.Combine(TempDir(), "list.slg")
         Dim t As New dsFiles.FilesDataTable
         t.Rows.Add("ABBA", "Waterloo", "SC1001", Nothing)
@@ -25,34 +25,36 @@ Public Class UploadTests
         t.WriteXml(slg)
         Dim f = ShowMain(slg)
         server.Use()
-        WhenShown("frmSLupload", Sub(u)
-                                     server.Endpoint(u)
-                                     Dim up = CType(u, frmSLupload)
-                                     up.txtEmail.Text = email
-                                     up.txtPassword.Text = password
-                                     ClickButton(u, "Login")
-                                     act(up)
-                                     u.Close()
-                                 End Sub)
+        For i = 1 To messageBoxes
+            AnswerMsgBox("OK")
+        Next
+        WhenShown("frmSLupload", Sub(u) u.BeginInvoke(Sub()
+                                                       server.Endpoint(u)
+                                                       Dim up = CType(u, frmSLupload)
+                                                       up.txtEmail.Text = email
+                                                       up.txtPassword.Text = password
+                                                       ClickButton(u, "Login")
+                                                       act(up)
+                                                       u.Close()
+                                                   End Sub))
         f.cmdUploadToPriteTro.PerformClick()
-        Return f
-    End Function
+        My.Forms.frmSLupload = Nothing
+    End Sub
 
     <Fact>
     Public Sub UploadWithPaidAccountAsksNameAndStoresSongs()
         Dim name As String = Nothing, expires As String = Nothing
         Using server As New StandIn(String.Format(Paid, Today.AddDays(30)))
-            WhenShown("Select an account name", Sub(ib)
-                                                     ib.Controls.OfType(Of TextBox).First().Text = "Pat's Karaoke"
-                                                     ClickButton(ib, "OK")
-                                                 End Sub)
-            AnswerMsgBox("OK")
-            OpenUpload(server, " Pat@Example.com ", "secret", Sub(u)
+            Upload(server, 3, " Pat@Example.com ", "secret", Sub(u)
                                                                  name = u.txtSLAccountName.Text
                                                                  expires = u.txtSL_ExpDate.Text
-                                                                 ClickButton(u, "Upload")
+                                                                 WhenShown("Select an account name", Sub(ib)
+                                                                                                          ib.Controls.OfType(Of TextBox).First().Text = "Pat's Karaoke"
+                                                                                                          Console.WriteLine("DBG ib " & Now) : ClickButton(ib, "OK")
+                                                                                                      End Sub)
+                                                                 Console.WriteLine("DBG before " & Now) : ClickButton(u, "Upload") : Console.WriteLine("DBG after " & Now)
                                                              End Sub)
-            Assert.Equal("", name)
+            Console.WriteLine("MSGS " & String.Join(" || ", Messages)) : Assert.Equal("", name)
             Assert.Equal(Today.AddDays(30).ToShortDateString, expires)
             Assert.Equal("Upload Complete" & vbNewLine & vbNewLine & "3 songs uploaded", Messages.Single())
             Assert.Contains("7|pat@example.com|secret|PatsKaraoke|", File.ReadAllText(Path.Combine(server.Dir, "Accounts.txt")))
@@ -65,11 +67,10 @@ Public Class UploadTests
     Public Sub ExpiredSubscriptionStopsUpload()
         Dim name As String = Nothing
         Using server As New StandIn(Expired)
-            AnswerMsgBox("OK")
-            OpenUpload(server, "joe@example.com", "karaoke", Sub(u)
-                                                                  name = u.txtSLAccountName.Text
-                                                                  ClickButton(u, "Upload")
-                                                              End Sub)
+            Upload(server, 1, "joe@example.com", "karaoke", Sub(u)
+                                                                 name = u.txtSLAccountName.Text
+                                                                 Console.WriteLine("DBG before " & Now) : ClickButton(u, "Upload") : Console.WriteLine("DBG after " & Now)
+                                                             End Sub)
             Assert.Equal("JoesKaraoke", name)
             Assert.Equal("Subscription expired or non-existent", Messages.Single())
             Assert.False(File.Exists(Path.Combine(server.Dir, "Songs_8.txt")))
@@ -79,16 +80,13 @@ Public Class UploadTests
     <Fact>
     Public Sub LoginErrors()
         Using server As New StandIn(Expired)
-            For i = 1 To 3
-                AnswerMsgBox("OK")
-            Next
-            OpenUpload(server, "", "karaoke", Sub(u)
-                                                  u.txtEmail.Text = "nobody@example.com"
-                                                  ClickButton(u, "Login")
-                                                  u.txtEmail.Text = "joe@example.com"
-                                                  u.txtPassword.Text = "wrong"
-                                                  ClickButton(u, "Login")
-                                              End Sub)
+            Upload(server, 3, "", "karaoke", Sub(u)
+                                                 u.txtEmail.Text = "nobody@example.com"
+                                                 ClickButton(u, "Login")
+                                                 u.txtEmail.Text = "joe@example.com"
+                                                 u.txtPassword.Text = "wrong"
+                                                 ClickButton(u, "Login")
+                                             End Sub)
             Assert.Equal({"You must enter your login email and password.",
                           "Invalid Email address.  The email address was not found in the customer database.",
                           "Incorrect Login password."}, Messages)

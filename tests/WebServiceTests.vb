@@ -21,6 +21,7 @@ Friend Class StandIn
         Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Server", "bin", "Debug", "net48", "StandInServer.exe"))
         Proc.StartInfo = New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", exe, New Uri(Url).Port, Dir)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim ready As New Threading.ManualResetEvent(False)
+        AddHandler Proc.OutputDataReceived, Sub(s, e) Console.WriteLine("SRV " & Now.ToString("HH:mm:ss.fff") & " " & e.Data)
         AddHandler Proc.OutputDataReceived, Sub(s, e) ready.Set()
         Proc.Start()
         Proc.BeginOutputReadLine()
@@ -31,6 +32,12 @@ Friend Class StandIn
     ''' <summary>Points the Calletix setting at this server (again after ShowMain reset it).</summary>
     Sub Use()
         My.Settings("Song_List_Generator_com_privitrasystems_www_WebServices") = Url & "webservices/webservices.asmx"
+        ' Mono's System.Web, at its first use by the Calletix proxy, swaps the configuration system
+        ' for one that reads the entry program's config, here the test runner's: put the test
+        ' assembly's config back, where the PriteTro client finds its endpoint.
+        Dim first As New SongListGenerator.com.Calletix.WebServices
+        Dim manager = GetType(Configuration.ConfigurationManager)
+        manager.GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Activator.CreateInstance(manager.Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True))
     End Sub
 
     Sub SetVersion(version As String)
@@ -81,15 +88,17 @@ Public Class WebServiceTests
 
     <Fact>
     Public Sub ActivationRefusedKeepsTrialMode()
-        Dim f = ShowMain()
+        Dim f = ShowMain(), dialog As Form = Nothing
         Using server As New StandIn("")
-            WhenShown("frmActivate", Sub(a)
-                                         CType(a, frmActivate).txtKey.Text = " SLG4-0000-1111 "
-                                         Console.WriteLine("DBG shown") : ClickButton(a, "Activate") : Console.WriteLine("DBG clicked")
-                                         a.Close()
-                                     End Sub)
+            WhenShown("frmActivate", Sub(a) a.BeginInvoke(Sub()
+                                                          dialog = a
+                                                          CType(a, frmActivate).txtKey.Text = " SLG4-0000-1111 "
+                                                          ClickButton(a, "Activate")
+                                                          a.Close()
+                                                      End Sub))
             AnswerMsgBox("OK")
             f.cmdActivate.PerformClick()
+            dialog.Dispose()
         End Using
 
         Assert.Equal(1, Messages.Count)

@@ -32,9 +32,10 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public Property Alignment As TextAlignment
         Public Property LineWeight As Single = 1
 
-        Public ReadOnly Property Text As String
+        ''' <summary>The font family asked for (the system may draw it with another).</summary>
+        Public ReadOnly Property FontName As String
             Get
-                Return If(Lines Is Nothing, "", String.Join(vbLf, Lines))
+                Return If(String.IsNullOrEmpty(Font.OriginalFontName), Font.Name, Font.OriginalFontName)
             End Get
         End Property
     End Class

@@ -55,7 +55,7 @@ Namespace GrapeCity.ActiveReports.Export.Pdf.Section
                                 cb.Stroke()
                             Case PageItemKind.Text
                                 If item.BackColor.A > 0 Then Fill(cb, item.BackColor, x, y - h, w, h)
-                                Dim bf As iTextSharp.text.pdf.BaseFont = StandardFont(item.Font)
+                                Dim bf As iTextSharp.text.pdf.BaseFont = StandardFont(item)
                                 Dim size As Single = item.Font.SizeInPoints
                                 Dim lineHeight As Single = item.Font.GetHeight(Pt)
                                 cb.BeginText()
@@ -89,9 +89,9 @@ Namespace GrapeCity.ActiveReports.Export.Pdf.Section
 
         ''' <summary>The built-in font nearest to a font: Times for serif families, Courier for
         ''' fixed-pitch ones, Helvetica for the rest, in its bold and italic forms.</summary>
-        Private Shared Function StandardFont(f As Font) As iTextSharp.text.pdf.BaseFont
-            Dim name As String = f.Name.ToLowerInvariant()
-            Dim bold As Boolean = f.Bold, italic As Boolean = f.Italic
+        Private Shared Function StandardFont(item As PageItem) As iTextSharp.text.pdf.BaseFont
+            Dim name As String = item.FontName.ToLowerInvariant()
+            Dim bold As Boolean = item.Font.Bold, italic As Boolean = item.Font.Italic
             Dim fontName As String
             If name.Contains("times") OrElse name.Contains("serif") AndAlso Not name.Contains("sans") Then
                 fontName = If(bold And italic, "Times-BoldItalic", If(bold, "Times-Bold", If(italic, "Times-Italic", "Times-Roman")))
@@ -133,7 +133,7 @@ Namespace GrapeCity.ActiveReports.Export.Html.Section
                         Case PageItemKind.Text
                             If item.BackColor.A > 0 Then css &= ";background:" & ColorTranslator.ToHtml(item.BackColor)
                             css &= ";white-space:pre;overflow:hidden;color:" & ColorTranslator.ToHtml(item.ForeColor) &
-                                ";font-family:'" & item.Font.Name & "';font-size:" & item.Font.SizeInPoints.ToString(Globalization.CultureInfo.InvariantCulture) & "pt" &
+                                ";font-family:'" & item.FontName & "';font-size:" & item.Font.SizeInPoints.ToString(Globalization.CultureInfo.InvariantCulture) & "pt" &
                                 If(item.Font.Bold, ";font-weight:bold", "") & If(item.Font.Italic, ";font-style:italic", "") &
                                 ";text-align:" & item.Alignment.ToString().ToLowerInvariant()
                             sb.AppendLine("<div style=""" & css & """>" & String.Join("<br>", item.Lines.Select(Function(l) Net.WebUtility.HtmlEncode(l))) & "</div>")
@@ -165,12 +165,12 @@ Namespace GrapeCity.ActiveReports.Export.Word.Section
                 If n > 0 Then body.Append("\page").AppendLine()
                 For Each item As PageItem In p.Items
                     If item.Kind <> PageItemKind.Text OrElse item.Lines.Length = 0 Then Continue For
-                    If Not fonts.Contains(item.Font.Name) Then fonts.Add(item.Font.Name)
+                    If Not fonts.Contains(item.FontName) Then fonts.Add(item.FontName)
                     If Not colors.Contains(item.ForeColor) Then colors.Add(item.ForeColor)
                     body.AppendFormat("\pard\pvpg\phpg\posx{0}\posy{1}\absw{2}\absh-{3}{4}\f{5}\fs{6}\cf{7}{8}{9} ",
                         CInt(item.X * Twips), CInt(item.Y * Twips), Math.Max(1, CInt(item.Width * Twips)), Math.Max(1, CInt(item.Height * Twips)),
                         If(item.Alignment = TextAlignment.Center, "\qc", If(item.Alignment = TextAlignment.Right, "\qr", "\ql")),
-                        fonts.IndexOf(item.Font.Name), CInt(item.Font.SizeInPoints * 2), colors.IndexOf(item.ForeColor) + 1,
+                        fonts.IndexOf(item.FontName), CInt(item.Font.SizeInPoints * 2), colors.IndexOf(item.ForeColor) + 1,
                         If(item.Font.Bold, "\b", "\b0"), If(item.Font.Italic, "\i", "\i0"))
                     body.Append(String.Join("\line ", item.Lines.Select(AddressOf Escape))).Append("\par").AppendLine()
                 Next

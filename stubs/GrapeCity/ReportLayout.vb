@@ -81,7 +81,7 @@ Namespace GrapeCity.ActiveReports
             For i As Integer = breakAt To _groups.Count - 1
                 If _groups(i).Visible Then
                     _groups(i).RaiseFormat()
-                    bands.Add(MakeBand(_groups(i), ColumnWidth, True))
+                    bands.Add(MakeBand(_groups(i), ColumnWidth))
                 End If
             Next
             If _detail IsNot Nothing AndAlso _detail.Visible Then
@@ -90,7 +90,7 @@ Namespace GrapeCity.ActiveReports
                 Dim h As Single = BandHeight(_detail, ColumnWidth)
                 _detail.Height = h
                 _detail.RaiseBeforePrint()
-                bands.Add(MakeBand(_detail, ColumnWidth, False, h))
+                bands.Add(MakeBand(_detail, ColumnWidth, h))
                 _detail.Height = designed
             End If
             Dim total As Single = bands.Sum(Function(b) b.Height)
@@ -124,7 +124,7 @@ Namespace GrapeCity.ActiveReports
             _y = Settings.Margins.Top
             If _header IsNot Nothing AndAlso _header.Visible Then
                 _header.RaiseFormat()
-                Place(MakeBand(_header, _report.PrintWidth, False), Settings.Margins.Left)
+                Place(MakeBand(_header, _report.PrintWidth), Settings.Margins.Left)
             End If
             _contentTop = _y
             RepeatHeaders(continuing)
@@ -134,7 +134,7 @@ Namespace GrapeCity.ActiveReports
             If _footer Is Nothing OrElse Not _footer.Visible Then Return
             _footer.RaiseFormat()
             _y = Settings.PaperHeight - Settings.Margins.Bottom - _footer.Height
-            Place(MakeBand(_footer, _report.PrintWidth, False, _footer.Height), Settings.Margins.Left)
+            Place(MakeBand(_footer, _report.PrintWidth, _footer.Height), Settings.Margins.Left)
         End Sub
 
         ''' <summary>Moves to the next column, or to a new page after the last one, and repeats there
@@ -155,7 +155,7 @@ Namespace GrapeCity.ActiveReports
             If _firstRecord Then Return
             For i As Integer = 0 To Math.Min(continuing, _groups.Count) - 1
                 If _groups(i).Visible AndAlso _groups(i).RepeatStyle = RepeatStyle.All Then
-                    Place(MakeBand(_groups(i), ColumnWidth, True), ColumnLeft())
+                    Place(MakeBand(_groups(i), ColumnWidth), ColumnLeft())
                 End If
             Next
         End Sub
@@ -251,7 +251,7 @@ Namespace GrapeCity.ActiveReports
             Return h
         End Function
 
-        Private Function MakeBand(s As Section, width As Single, isGroup As Boolean, Optional height As Single = -1) As Band
+        Private Function MakeBand(s As Section, width As Single, Optional height As Single = -1) As Band
             Dim b As New Band With {.Height = If(height >= 0, height, BandHeight(s, width))}
             If s.BackColor.A > 0 AndAlso b.Height > 0 Then
                 b.Items.Add(New PageItem With {.Kind = PageItemKind.Box, .Width = width, .Height = b.Height, .BackColor = s.BackColor})
