@@ -56,4 +56,21 @@ Public Class StartTests
         Assert.Equal("Title, Artist, DiscID", SavedSetting("GridSortFilter"))
         Assert.Equal("False", SavedSetting("WindowMaximized"))
     End Sub
+
+    <Fact>
+    Public Sub FirstStartSavesDefaultsForTheNextStart()
+        Dim data = TempDir()
+        Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SongListGenerator.exe") & """") With {.UseShellExecute = False}
+        start.EnvironmentVariables("XDG_DATA_HOME") = data
+        Using program = Process.Start(start)
+            For i = 1 To 100
+                If Directory.GetFiles(data, "user.config", SearchOption.AllDirectories).Any() Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+            Threading.Thread.Sleep(1000)
+            program.Kill()
+        End Using
+        Assert.Equal("Artist, Title, DiscID", SavedSetting("GridSortFilter", data))
+        Assert.Equal("SC ZM SF LG DK", SavedSetting("BookVersionsPreferred", data))
+    End Sub
 End Class

@@ -118,9 +118,10 @@ Public Module TestSupport
                                 End Sub)
     End Sub
 
-    ''' <summary>The value of a user setting as the program last saved it.</summary>
-    Public Function SavedSetting(name As String) As String
-        Dim cfg = XDocument.Load(New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)).GetFiles("user.config", SearchOption.AllDirectories).OrderBy(Function(x) x.LastWriteTimeUtc).Last().FullName)
+    ''' <summary>The value of a user setting as the program last saved it (under dataDir).</summary>
+    Public Function SavedSetting(name As String, Optional dataDir As String = Nothing) As String
+        If dataDir Is Nothing Then dataDir = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        Dim cfg = XDocument.Load(New DirectoryInfo(dataDir).GetFiles("user.config", SearchOption.AllDirectories).OrderBy(Function(x) x.LastWriteTimeUtc).Last().FullName)
         Return cfg...<setting>.Single(Function(e) e.@name = name).<value>.Value.Trim()
     End Function
 
