@@ -28,7 +28,7 @@ Module modWebServicesAppData
         Try
             WS.Timeout = 10000
             Info = WS.VersionCheck(ProductID)
-            If Info Is Nothing OrElse New Version(Info.VersionString) <= My.Application.Info.Version Then Exit Sub
+            If Info Is Nothing OrElse New Version(Info.VersionString) <= Reflection.Assembly.GetExecutingAssembly().GetName().Version Then Exit Sub
         Catch ex As Exception
             Exit Sub
         End Try

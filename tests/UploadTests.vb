@@ -45,16 +45,16 @@ Public Class UploadTests
     Public Sub UploadWithPaidAccountAsksNameAndStoresSongs()
         Dim name As String = Nothing, expires As String = Nothing
         Using server As New StandIn(String.Format(Paid, Today.AddDays(30)))
-            Upload(server, 3, " Pat@Example.com ", "secret", Sub(u)
+            Upload(server, 1, " Pat@Example.com ", "secret", Sub(u)
                                                                  name = u.txtSLAccountName.Text
                                                                  expires = u.txtSL_ExpDate.Text
                                                                  WhenShown("Select an account name", Sub(ib)
                                                                                                           ib.Controls.OfType(Of TextBox).First().Text = "Pat's Karaoke"
-                                                                                                          Console.WriteLine("DBG ib " & Now) : ClickButton(ib, "OK")
+                                                                                                          ClickButton(ib, "OK")
                                                                                                       End Sub)
-                                                                 Console.WriteLine("DBG before " & Now) : ClickButton(u, "Upload") : Console.WriteLine("DBG after " & Now)
+                                                                 ClickButton(u, "Upload")
                                                              End Sub)
-            Console.WriteLine("MSGS " & String.Join(" || ", Messages)) : Assert.Equal("", name)
+            Assert.Equal("", name)
             Assert.Equal(Today.AddDays(30).ToShortDateString, expires)
             Assert.Equal("Upload Complete" & vbNewLine & vbNewLine & "3 songs uploaded", Messages.Single())
             Assert.Contains("7|pat@example.com|secret|PatsKaraoke|", File.ReadAllText(Path.Combine(server.Dir, "Accounts.txt")))
@@ -69,7 +69,7 @@ Public Class UploadTests
         Using server As New StandIn(Expired)
             Upload(server, 1, "joe@example.com", "karaoke", Sub(u)
                                                                  name = u.txtSLAccountName.Text
-                                                                 Console.WriteLine("DBG before " & Now) : ClickButton(u, "Upload") : Console.WriteLine("DBG after " & Now)
+                                                                 ClickButton(u, "Upload")
                                                              End Sub)
             Assert.Equal("JoesKaraoke", name)
             Assert.Equal("Subscription expired or non-existent", Messages.Single())

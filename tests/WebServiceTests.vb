@@ -13,15 +13,15 @@ Friend Class StandIn
 
     Sub New(accounts As String, Optional version As String = "4.0.0")
         File.WriteAllText(Path.Combine(Dir, "Accounts.txt"), accounts)
-        SetVersion(version)
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
         Url = "http://127.0.0.1:" & CType(l.LocalEndpoint, Net.IPEndPoint).Port & "/"
         l.Stop()
+        SetVersion(version)
         Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Server", "bin", "Debug", "net48", "StandInServer.exe"))
         Proc.StartInfo = New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", exe, New Uri(Url).Port, Dir)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim ready As New Threading.ManualResetEvent(False)
-        AddHandler Proc.OutputDataReceived, Sub(s, e) Console.WriteLine("SRV " & Now.ToString("HH:mm:ss.fff") & " " & e.Data)
+        AddHandler Proc.OutputDataReceived, Sub(s, e) Console.WriteLine("SRV " & e.Data)
         AddHandler Proc.OutputDataReceived, Sub(s, e) ready.Set()
         Proc.Start()
         Proc.BeginOutputReadLine()
@@ -29,7 +29,7 @@ Friend Class StandIn
         Use()
     End Sub
 
-    ''' <summary>Points the Calletix setting at this server (again after ShowMain reset it).</summary>
+    ''' <summary>Points the Calletix setting at this server (again after ShowMain, which may reset it).</summary>
     Sub Use()
         My.Settings("Song_List_Generator_com_privitrasystems_www_WebServices") = Url & "webservices/webservices.asmx"
         ' Mono's System.Web, at its first use by the Calletix proxy, swaps the configuration system
@@ -77,7 +77,7 @@ Public Class WebServiceTests
             Assert.Contains("new version (99.1)", Messages(0))
             Assert.Contains("Faster books.", Messages(0))
 
-            server.SetVersion(My.Application.Info.Version.ToString)
+            server.SetVersion(GetType(frmMAIN).Assembly.GetName().Version.ToString)
             Messages.Clear()
             AnswerMsgBox("No")
             VersionCheck()
