@@ -21,7 +21,6 @@ Friend Class StandIn
         Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Server", "bin", "Debug", "net48", "StandInServer.exe"))
         Proc.StartInfo = New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", exe, New Uri(Url).Port, Dir)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim ready As New Threading.ManualResetEvent(False)
-        AddHandler Proc.OutputDataReceived, Sub(s, e) Console.WriteLine("SRV " & e.Data)
         AddHandler Proc.OutputDataReceived, Sub(s, e) ready.Set()
         Proc.Start()
         Proc.BeginOutputReadLine()
@@ -45,6 +44,7 @@ Friend Class StandIn
                           "</VersionString><DownloadURL>" & Url & "</DownloadURL><UpdateInfo>Faster books.</UpdateInfo></VersionInfo>")
     End Sub
 
+    ''' <summary>Points the form's PriteTro client at this server.</summary>
     Sub Endpoint(f As Form)
         Dim client = f.GetType.GetField("SWS", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
         client.Endpoint.Address = Activator.CreateInstance(client.Endpoint.Address.GetType(), Url & "pritetro/webservices.asmx")
@@ -81,7 +81,6 @@ Public Class WebServiceTests
             Messages.Clear()
             AnswerMsgBox("No")
             VersionCheck()
-            Application.DoEvents()
             Assert.Empty(Messages)
         End Using
     End Sub

@@ -42,7 +42,6 @@ Module Program
         Dim Body As XElement = Nothing
         Dim Reply As XElement
         Context.Response.ContentType = "text/xml; charset=utf-8"
-        Context.Response.KeepAlive = False
         Try
             If Context.Request.HttpMethod <> "POST" OrElse Action = "" Then
                 Throw New ApplicationException("Stand-in web service: send a SOAP 1.1 POST with a SOAPAction header.")
