@@ -85,6 +85,16 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub ImportByTagsTakesSongWithoutAlbum()
+        Dim dir = TempDir()
+        WriteMp3(Path.Combine(dir, "a.mp3"), "Waterloo", "ABBA", "SC1")
+        WriteMp3(Path.Combine(dir, "b.mp3"), "Bicycle Race", "Queen")
+        ShowMain()
+        Import(dir, 2)
+        Assert.Equal({"ABBA|Waterloo|SC1|SC", "Queen|Bicycle Race||DJ"}, Rows())
+    End Sub
+
+    <Fact>
     Public Sub FailedFilesAreListedAndMovedWithTheirCdg()
         Dim dir = MakeFiles(TempDir(), "ABBA - Waterloo.mp3", "badname.mp3", "badname.cdg", "worse.kar")
         Dim dest = TempDir()

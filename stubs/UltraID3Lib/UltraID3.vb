@@ -3,7 +3,7 @@
 Namespace HundredMilesSoftware.UltraID3Lib
 
     ''' <summary>
-    ''' Reads the ID3 tags of one MP3 file. A tag the file lacks reads as Nothing.
+    ''' Reads the ID3 tags of one MP3 file. A tag the file lacks reads as an empty string.
     ''' </summary>
     Public Class UltraID3
 
@@ -20,19 +20,19 @@ Namespace HundredMilesSoftware.UltraID3Lib
 
         Public ReadOnly Property Title() As String
             Get
-                Return tags.Title
+                Return If(tags.Title, "")
             End Get
         End Property
 
         Public ReadOnly Property Artist() As String
             Get
-                Return tags.JoinedPerformers
+                Return If(tags.JoinedPerformers, "")
             End Get
         End Property
 
         Public ReadOnly Property Album() As String
             Get
-                Return tags.Album
+                Return If(tags.Album, "")
             End Get
         End Property
     End Class
