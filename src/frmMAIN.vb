@@ -1496,6 +1496,8 @@ TheEnd:
     Friend Sub RemoveFiles()
 
         'here we remove songs from dtFiles based on filter parameters
+        ' Commits pending grid deletions first, so rows marked deleted are not read below.
+        dtFiles.AcceptChanges()
 
         Me.lblMessage.Text = "Finding/Removing Songs..."
         Me.lbl2.Text = ""

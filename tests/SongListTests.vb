@@ -113,6 +113,25 @@ Public Class SongListTests
     End Sub
 
     <Fact>
+    Public Sub RemoveFilterAfterDeleteSelected()
+        Dim f = MainWith("Love Band|Song|SC1", "Lover|Tune|SC2", "Other|Hit|SC3")
+        f.ugTitles.Rows(0).Selected = True
+        f.cmDeleteSelected.PerformClick()
+        WhenShown("frmFilterSongs", Sub(d)
+                                        Dim r = CType(d, frmFilterSongs)
+                                        r.cboField.SelectedItem = "Artist"
+                                        r.txtFilterText.Text = "love"
+                                        r.cmdOK.PerformClick()
+                                    End Sub)
+        AnswerMsgBox("OK")
+        f.cmRemoveFilter.PerformClick()
+
+        Assert.Equal("1 songs removed from list", Messages.Single())
+        Assert.Equal({"Other"}, Column(f, 0))
+        Assert.Equal("1", f.lblTotal.Text)
+    End Sub
+
+    <Fact>
     Public Sub VersionsShowOneRowPerSong()
         Dim f = MainWith("abba|waterloo|SC100", "ABBA|Waterloo|CB200", "ABBA|WATERLOO|SC300", "Queen|Bicycle|")
         f.cmdShowVersions.PerformClick()
