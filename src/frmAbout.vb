@@ -47,7 +47,7 @@ vbNewLine & vbNewLine & _
     End Sub
 
     Private Sub hlLSwebsite_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles hlLSwebsite.LinkClicked
-        Process.Start("http://www.Calletix.example")
+        OpenInDesktop("http://www.Calletix.example")
     End Sub
 
     Private Sub timerCreditScroll_Tick(sender As Object, e As EventArgs) Handles timerCreditScroll.Tick

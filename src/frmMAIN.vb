@@ -438,7 +438,7 @@ Public Class frmMAIN
 
     Private Sub cmdrensaTia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdrensaTia.Click
 
-        Process.Start("http://www.rensaTia.example")
+        OpenInDesktop("http://www.rensaTia.example")
 
     End Sub
 
@@ -609,7 +609,7 @@ Public Class frmMAIN
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
         ' Opens the bundled help page from the help folder beside the executable, using the
         ' default handler for .htm files.
-        Process.Start(Application.StartupPath & "\help\index.htm")
+        OpenInDesktop(Application.StartupPath & "\help\index.htm")
     End Sub
 
     Private Sub cmdAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAbout.Click

@@ -222,7 +222,7 @@ Public Class frmSLupload
 
         ' TAKE USER TO BROWSER SO THEY CAN PURCHASE A SUBSCRIPTION
 
-        System.Diagnostics.Process.Start("http://calletix.com/products.aspx#pritetro")
+        OpenInDesktop("http://calletix.com/products.aspx#pritetro")
 
     End Sub
 

@@ -17,6 +17,19 @@ Module modUtils
         Return fcontent
     End Function
 
+    ''' <summary>
+    ''' Opens a web address or file with the desktop's handler: Process.Start on Windows; under
+    ''' Mono on Linux, which no longer hands such a target on, xdg-open with the path's backslashes
+    ''' turned into slashes.
+    ''' </summary>
+    Public Sub OpenInDesktop(ByVal Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Target.Replace("\", "/") & """")
+        Else
+            Process.Start(Target)
+        End If
+    End Sub
+
     'This truncates a string to the specified length (returns the whole string if it's less than the length)
     Public Function Truncate(value As String, length As Integer) As String
         ' For example Truncate("Hello", 3) gives "Hel", and a length equal to the string's length

@@ -35,7 +35,7 @@ Module modWebServicesAppData
 
         If MsgBox("A new version (" & Info.VersionString & ") of " & My.Application.Info.Title & " is available." & vbNewLine & vbNewLine &
                   Info.UpdateInfo & vbNewLine & vbNewLine & "Would you like to download it now?", vbYesNo Or vbInformation, "Update Available") = MsgBoxResult.Yes Then
-            Process.Start(Info.DownloadURL)
+            OpenInDesktop(Info.DownloadURL)
         End If
     End Sub
 
