@@ -145,8 +145,8 @@ Partial Public Class frmGenerateBook
                 ddlVersionsLimit.Text = 3
             Case 7 ' 1 column, artist title diskid
                 ddlPageColumnCount.Text = 1
-                ' The second field here is DiscID with unique songs off, so it stays DiscID once
-                ' SetDataColumns runs below.
+                ' Unique songs are on, so the third field is Versions, as in the other single-column
+                ' karaoke preset.
                 ddlFontSize.Text = 11 ' 10 when portrait
                 ddlArtistFontSize.Text = 11
                 ddlSort.SelectedIndex = 1

@@ -127,7 +127,7 @@ Partial Public Class frmGenerateBook
     ''' <summary>
     ''' Copies every control back into My.Settings, saves once, then closes the form. Numbers typed
     ''' into combo boxes go through Val, which reads only the leading number: "12pt" becomes 12 and
-    ''' "abc" becomes 0. The page measures go through CDec instead.
+    ''' "abc" becomes 0. The page measures go through CDec instead, and only when they hold a number.
     ''' </summary>
     Private Sub cmdGenerate_Click(sender As System.Object, e As System.EventArgs) Handles cmdGenerate.Click
 
@@ -167,14 +167,14 @@ Partial Public Class frmGenerateBook
         My.Settings.BookVersionsUsePreferred = cbShowPreferredVersionsFirst.Checked
         My.Settings.BookVersionsPreferred = txtPreferredVersions.Text
         My.Settings.BookVersionsShowQtyOnLimitExceed = cbVersionsShowQtyOnLimitExceed.Checked
-        ' CDec parses with the current culture. Empty or non-numeric text throws here, before
-        ' My.Settings.Save runs, so nothing from this click is persisted.
-        My.Settings.PageSizeWidth = CDec(txtPageSizeWidth.Text)
-        My.Settings.PageSizeHeight = CDec(txtPageSizeHeight.Text)
-        My.Settings.PageMarginTop = CDec(txtPageMarginTop.Text)
-        My.Settings.PageMarginBottom = CDec(txtPageMarginBottom.Text)
-        My.Settings.PageMarginLeft = CDec(txtPageMarginLeft.Text)
-        My.Settings.PageMarginRight = CDec(txtPageMarginRight.Text)
+        ' CDec parses with the current culture. A box left empty or holding no number keeps the
+        ' stored measure.
+        If IsNumeric(txtPageSizeWidth.Text) Then My.Settings.PageSizeWidth = CDec(txtPageSizeWidth.Text)
+        If IsNumeric(txtPageSizeHeight.Text) Then My.Settings.PageSizeHeight = CDec(txtPageSizeHeight.Text)
+        If IsNumeric(txtPageMarginTop.Text) Then My.Settings.PageMarginTop = CDec(txtPageMarginTop.Text)
+        If IsNumeric(txtPageMarginBottom.Text) Then My.Settings.PageMarginBottom = CDec(txtPageMarginBottom.Text)
+        If IsNumeric(txtPageMarginLeft.Text) Then My.Settings.PageMarginLeft = CDec(txtPageMarginLeft.Text)
+        If IsNumeric(txtPageMarginRight.Text) Then My.Settings.PageMarginRight = CDec(txtPageMarginRight.Text)
         My.Settings.PageFlipEvenPageMargins = cbPageFlipEvenPageMargins.Checked
         My.Settings.PageShowDatePrinted = cbShowDatePrinted.Checked
         My.Settings.PageShowPageNumbers = cbShowPageNumbers.Checked

@@ -152,9 +152,7 @@ Public Class frmImportTitles
 
         ' Browsing starts at the last saved path, not at the path now shown in the label.
         FolderBrowserDialog1.SelectedPath = My.Settings.ImportPath
-        FolderBrowserDialog1.ShowDialog()
-
-        If FolderBrowserDialog1.SelectedPath <> "" Then
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK And FolderBrowserDialog1.SelectedPath <> "" Then
             lblPath.Text = FolderBrowserDialog1.SelectedPath
         End If
     End Sub

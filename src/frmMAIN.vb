@@ -238,8 +238,8 @@ Public Class frmMAIN
                 panelProgress.Hide()
 
             Catch ex As Exception
-                ' Any failure while deleting or writing only hides the panel; no message is shown.
                 panelProgress.Hide()
+                MsgBox("An error occured while saving the list.  The operation could not complete.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
             End Try
 
         End If
@@ -381,13 +381,13 @@ Public Class frmMAIN
 
             Dim X As Integer
 
-            ' File number 1 is used for VB file I/O. The old file is deleted first, and Output
-            ' mode creates the new one.
-            If System.IO.File.Exists(FileName) Then System.IO.File.Delete(FileName)
-            FileOpen(1, FileName, OpenMode.Output, OpenAccess.Write)
-
             'write data
             Try
+
+                ' File number 1 is used for VB file I/O. The old file is deleted first, and Output
+                ' mode creates the new one.
+                If System.IO.File.Exists(FileName) Then System.IO.File.Delete(FileName)
+                FileOpen(1, FileName, OpenMode.Output, OpenAccess.Write)
 
                 For X = 0 To ugTitles.Rows.Count - 1
                     ProgressBar1.Value = X + 1
@@ -487,6 +487,7 @@ Public Class frmMAIN
         'called when tool strip button is clicked.
         Dim f As New frmAddSong
         f.ShowDialog(Me)
+        VersionsCalculated = False
         'make sure to re-load grid
         ShowData()
 
@@ -751,7 +752,7 @@ Public Class frmMAIN
 
                     ' Only files whose extension appears in this space-separated list are parsed.
                     ' Any other file is passed over without counting as a failure.
-                    If InStr("AAC AIF AIFC AIFF AIFR AVI BIN DAT DIVX FLAC FLV GVI KAR KFN KMA KMF KMH KOK M4A M4P MID MOV MP2 MP2A MP3 MP4 MPG MPEG OGG OTS RA RAM ST3 VOB WAV WAVE WMA WMV ZIP", sExtension) Then
+                    If InStr(" AAC AIF AIFC AIFF AIFR AVI BIN DAT DIVX FLAC FLV GVI KAR KFN KMA KMF KMH KOK M4A M4P MID MOV MP2 MP2A MP3 MP4 MPG MPEG OGG OTS RA RAM ST3 VOB WAV WAVE WMA WMV ZIP ", " " & sExtension & " ") Then
 
                         'remove extension from sFileName
                         FileName = Mid(FileName, 1, FileName.Length - filInfo.Extension.Length)
@@ -1432,6 +1433,7 @@ TheEnd:
         'if we are showing versions, then versions should be re-calculated using current settings before generating
         If My.Settings.BookUseUniqueSongs And Not VersionsCalculated Then
             FindVersions()
+            ShowData()
         End If
 
         Me.lblMessage.Text = "Generating Song List..."
@@ -1536,6 +1538,7 @@ TheEnd:
         Me.lblMessage.Text = "Synchronizing Data..."
         Application.DoEvents()
         dtFiles.EndLoadData()
+        VersionsCalculated = False
 
         ugTitles.ResumeSummaryUpdates(True)
         ugTitles.ResumeLayout()
@@ -1620,9 +1623,13 @@ TheEnd:
         ' containing a DTD instead of processing it.
         xmlSettings.DtdProcessing = System.Xml.DtdProcessing.Prohibit
         xmlSettings.XmlResolver = Nothing
-        Using xmlReader As System.Xml.XmlReader = System.Xml.XmlReader.Create(FileName, xmlSettings)
-            dtFiles.ReadXml(xmlReader)
-        End Using
+        Try
+            Using xmlReader As System.Xml.XmlReader = System.Xml.XmlReader.Create(FileName, xmlSettings)
+                dtFiles.ReadXml(xmlReader)
+            End Using
+        Catch ex As Exception
+            MsgBox("An error occured while opening the list.  The operation could not complete.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
+        End Try
         dtFiles.EndLoadData()
 
         ' Loaded Versions values may not match the current settings, so they are marked for

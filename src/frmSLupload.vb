@@ -64,6 +64,7 @@ Public Class frmSLupload
 
         gbSLAccountName.Visible = True
         txtSLAccountName.Text = WS.SL_GetAccountName(Email, Password)
+        AccountName = txtSLAccountName.Text
         txtSL_ExpDate.Text = WS.SL_GetAccountExpDate(Email, Password).ToShortDateString
         Cursor = Cursors.Default
 
@@ -178,6 +179,7 @@ Public Class frmSLupload
                 If upload_result <> "" Then
                     If MsgBox("Error on receiving end.  Would you like to continue?" & vbNewLine & vbNewLine & "Error message:" & vbNewLine & vbNewLine & upload_result, _
                               vbYesNo Or vbExclamation) = MsgBoxResult.No Then
+                        cmdCancel.Enabled = True
                         Exit Sub
                     End If
                     upload_result = ""

@@ -12,9 +12,11 @@ Module modUtils
         Catch ex As Exception
             Return ""
         End Try
-        Dim reader As New System.IO.StreamReader(response.GetResponseStream)
-        Dim fcontent As String = reader.ReadToEnd
-        Return fcontent
+        Using response
+            Dim reader As New System.IO.StreamReader(response.GetResponseStream)
+            Dim fcontent As String = reader.ReadToEnd
+            Return fcontent
+        End Using
     End Function
 
     ''' <summary>
@@ -65,10 +67,10 @@ Module modUtils
 
     Public Sub CleanDBNullsFromRow(ByRef R As DataRow)
         'Cleans a single row with DBnull into a proper normal value
-        Dim T As New DataTable
-        T.Rows.Add(R)
+        Dim T As DataTable = R.Table.Clone
+        T.Rows.Add(R.ItemArray)
         CleanDBNulls(T)
-        R = T.Rows(0)
+        R.ItemArray = T.Rows(0).ItemArray
     End Sub
 
     ''' <summary>

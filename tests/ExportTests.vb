@@ -60,6 +60,13 @@ Public Class ExportTests
         f.cmdExportCSV.PerformClick()
 
         Assert.Equal({"""ABBA"",""Waterloo"",""CB55""", """ABBA"",""Waterloo"",""SC1001""", """Queen"",""Bicycle"",""SC2"""}, File.ReadAllLines(csv))
+
+        ' A name taken by a folder can't be written: the error is shown and the window is usable again.
+        AnswerFileDialog(Directory.CreateDirectory(Path.Combine(TempDir(), "songs.csv")).FullName)
+        AnswerMsgBox("OK")
+        f.cmdExportCSV.PerformClick()
+        Assert.Equal("An error occured while exporting to CSV.  The operation could not complete.", Messages.Single())
+        Assert.False(f.panelProgress.Visible)
     End Sub
 
     <Fact>

@@ -40,6 +40,18 @@ Public Class SongListTests
         Assert.Equal("2", f.lblTotal.Text)
         Assert.Equal({"ABBA", "Queen"}, Column(f, 0))
         Assert.Equal({"", "SC1"}, Column(f, 2))
+
+        ' A save to a name taken by a folder and an open of a file that isn't a list both say so.
+        AnswerFileDialog(Directory.CreateDirectory(Path.Combine(TempDir(), "songs.slg")).FullName)
+        AnswerMsgBox("OK")
+        f.menuSaveSLG.PerformClick()
+        File.WriteAllText(slg, "not a list")
+        AnswerFileDialog(slg)
+        AnswerMsgBox("OK")
+        f.menuOpenSLG.PerformClick()
+        Assert.Equal({"An error occured while saving the list.  The operation could not complete.",
+                      "An error occured while opening the list.  The operation could not complete."}, Messages)
+        Assert.Equal(Cursors.Default, f.Cursor)
     End Sub
 
     <Fact>
@@ -144,5 +156,27 @@ Public Class SongListTests
         f.cmdShowVersions.PerformClick()
         Assert.Equal("4", f.lblTotal.Text)
         Assert.False(f.ugTitles.DisplayLayout.Bands(0).Columns(2).Hidden)
+
+        ' Removing or adding songs makes the versions stale.
+        WhenShown("frmFilterSongs", Sub(d)
+                                        Dim r = CType(d, frmFilterSongs)
+                                        r.cboField.SelectedItem = "DiscID"
+                                        r.txtFilterText.Text = "CB"
+                                        r.cmdOK.PerformClick()
+                                    End Sub)
+        AnswerMsgBox("OK")
+        f.cmRemoveFilter.PerformClick()
+        f.cmdShowVersions.PerformClick()
+        Assert.Equal({"SC", "DJ"}, Column(f, 3))
+        f.cmdShowVersions.PerformClick()
+        WhenShown("frmAddSong", Sub(d)
+                                    Dim a = CType(d, frmAddSong)
+                                    a.txtArtist.Text = "Queen" : a.txtTitle.Text = "Bicycle" : a.txtDiscID.Text = "SC5"
+                                    a.cmdAdd.PerformClick()
+                                    a.cmdClose.PerformClick()
+                                End Sub)
+        f.cmAddSong.PerformClick()
+        f.cmdShowVersions.PerformClick()
+        Assert.Equal({"SC", "DJ SC"}, Column(f, 3))
     End Sub
 End Class

@@ -41,7 +41,12 @@ Public Class SongbookTests
     <Fact>
     Public Sub ArtistGroupedBookIsShownAndExported()
         Dim v = Generate({({"Queen", "Bicycle Race", "SC2001"}), ({"ABBA", "Waterloo", "SC1001"}), ({"abba", "Fernando", "SC1002"})},
-                         Sub(g) g.ddlPresets.SelectedIndex = 0)
+                         Sub(g)
+                             g.ddlPresets.SelectedIndex = 0
+                             g.txtPageMarginTop.Text = ""
+                         End Sub)
+        ' A page measure left empty keeps the stored one.
+        Assert.Equal(0.75D, My.Settings.PageMarginTop)
 
         ' "ABBA" after "abba" stays in the group of the spelling that came first.
         Assert.Equal("Songs by Artist|Title|abba|Fernando|Waterloo|Queen|Bicycle Race", String.Join("|", BookText(v).Split(CChar(vbLf)).Where(Function(l) l <> "").Take(7)))
@@ -71,6 +76,17 @@ Public Class SongbookTests
         Assert.Contains("Waterloo" & vbLf & "ZM DK SC", text)
         Assert.Contains("Bicycle Race" & vbLf & "DJ", text)
         Assert.Single(text.Split(CChar(vbLf)), "Waterloo")
+
+        ' The grid shows the list the book was made from: a delete there reaches the saved list.
+        Dim main = My.Forms.frmMAIN
+        main.ugTitles.Rows(0).Selected = True
+        main.cmDeleteSelected.PerformClick()
+        Dim slg = Path.Combine(TempDir(), "saved.slg")
+        AnswerFileDialog(slg)
+        main.menuSaveSLG.PerformClick()
+        Dim saved As New dsFiles.FilesDataTable
+        saved.ReadXml(slg)
+        Assert.Equal(3, saved.Rows.Count)
     End Sub
 
     ''' <summary>Unlicensed, the book stops at 1,000 songs with the trial message; even pages get

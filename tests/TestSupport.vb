@@ -11,6 +11,9 @@ Public Module TestSupport
 
     Private ReadOnly pending As New List(Of Tuple(Of String, Action(Of Form), Date))
     Private ReadOnly handled As New HashSet(Of Form)
+    ''' <summary>The answered forms still shown: a dialog shown again (Mono's file dialogs keep
+    ''' their form) is answered again.</summary>
+    Private ReadOnly showing As New HashSet(Of Form)
     Private WithEvents poll As New Timer With {.Interval = 100}
 
     ''' <summary>
@@ -66,6 +69,7 @@ Public Module TestSupport
     ''' key; it gives up after 20 seconds.
     ''' </summary>
     Public Sub WhenShown(key As String, act As Action(Of Form))
+        showing.RemoveWhere(Function(h) Not h.Visible)
         pending.Add(Tuple.Create(key.ToLower, act, Now.AddSeconds(20)))
         poll.Start()
     End Sub
@@ -74,11 +78,12 @@ Public Module TestSupport
         pending.RemoveAll(Function(p) p.Item3 < Now)
         If pending.Count = 0 Then poll.Stop() : Exit Sub
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse handled.Contains(f) Then Continue For
+            If Not f.Visible OrElse showing.Contains(f) Then Continue For
             Dim p = pending.FirstOrDefault(Function(x) (f.GetType.Name & " " & f.Text).ToLower.Contains(x.Item1))
             If p Is Nothing Then Continue For
             pending.Remove(p)
             handled.Add(f)
+            showing.Add(f)
             f.BeginInvoke(p.Item2, f)
             Exit For
         Next
