@@ -18,6 +18,18 @@ Public Class SongListTests
         Return f
     End Function
 
+    ''' <summary>Runs Remove by the filter dialog with field and text, answering its count message.</summary>
+    Private Sub RemoveBy(f As frmMAIN, field As String, text As String)
+        WhenShown("frmFilterSongs", Sub(d)
+                                        Dim r = CType(d, frmFilterSongs)
+                                        r.cboField.SelectedItem = field
+                                        r.txtFilterText.Text = text
+                                        r.cmdOK.PerformClick()
+                                    End Sub)
+        AnswerMsgBox("OK")
+        f.cmRemoveFilter.PerformClick()
+    End Sub
+
     Private Function Column(f As frmMAIN, i As Integer) As String()
         Return Enumerable.Range(0, f.ugTitles.Rows.Count).Select(Function(r) CStr(f.ugTitles.Rows(r).Cells(i).Value)).ToArray()
     End Function
@@ -94,14 +106,7 @@ Public Class SongListTests
         f.cmRemoveFilter.PerformClick()
         Assert.Equal("3", f.lblTotal.Text)
 
-        WhenShown("frmFilterSongs", Sub(d)
-                                        Dim r = CType(d, frmFilterSongs)
-                                        r.cboField.SelectedItem = "Title"
-                                        r.txtFilterText.Text = "LOVE"
-                                        r.cmdOK.PerformClick()
-                                    End Sub)
-        AnswerMsgBox("OK")
-        f.cmRemoveFilter.PerformClick()
+        RemoveBy(f, "Title", "LOVE")
 
         Assert.Equal("1 songs removed from list", Messages.Single())
         Assert.Equal({"Love Band", "Third"}, Column(f, 0))
@@ -129,14 +134,7 @@ Public Class SongListTests
         Dim f = MainWith("Love Band|Song|SC1", "Lover|Tune|SC2", "Other|Hit|SC3")
         f.ugTitles.Rows(0).Selected = True
         f.cmDeleteSelected.PerformClick()
-        WhenShown("frmFilterSongs", Sub(d)
-                                        Dim r = CType(d, frmFilterSongs)
-                                        r.cboField.SelectedItem = "Artist"
-                                        r.txtFilterText.Text = "love"
-                                        r.cmdOK.PerformClick()
-                                    End Sub)
-        AnswerMsgBox("OK")
-        f.cmRemoveFilter.PerformClick()
+        RemoveBy(f, "Artist", "love")
 
         Assert.Equal("1 songs removed from list", Messages.Single())
         Assert.Equal({"Other"}, Column(f, 0))
@@ -158,14 +156,7 @@ Public Class SongListTests
         Assert.False(f.ugTitles.DisplayLayout.Bands(0).Columns(2).Hidden)
 
         ' Removing or adding songs makes the versions stale.
-        WhenShown("frmFilterSongs", Sub(d)
-                                        Dim r = CType(d, frmFilterSongs)
-                                        r.cboField.SelectedItem = "DiscID"
-                                        r.txtFilterText.Text = "CB"
-                                        r.cmdOK.PerformClick()
-                                    End Sub)
-        AnswerMsgBox("OK")
-        f.cmRemoveFilter.PerformClick()
+        RemoveBy(f, "DiscID", "CB")
         f.cmdShowVersions.PerformClick()
         Assert.Equal({"SC", "DJ"}, Column(f, 3))
         f.cmdShowVersions.PerformClick()
