@@ -1,4 +1,0 @@
-Partial Class frmGenerateBook
-    Inherits System.Windows.Forms.Form
-
-End Class
