@@ -1,12 +1,6 @@
 Partial Public Class frmGenerateBook
     Inherits System.Windows.Forms.Form
 
-#Region "Properties"
-#End Region
-
-#Region "Constructors"
-#End Region
-
 #Region "Methods"
     ''' <summary>
     ''' Lays out the song book by driving a set of option controls from a preset list or from the

@@ -50,7 +50,7 @@ Partial Public Class frmGenerateBook
         cbArtistItalic.Checked = My.Settings.BookArtistItalics
 
         ' Page size and margins round-trip as text. They are written here with ToString and read
-        ' back with CDec in cmdGenerate_Click, which throws on text that is not a number.
+        ' back with CDec in cmdGenerate_Click, when they hold a number.
         txtPageSizeWidth.Text = My.Settings.PageSizeWidth.ToString
         txtPageSizeHeight.Text = My.Settings.PageSizeHeight.ToString
         txtPageMarginTop.Text = My.Settings.PageMarginTop.ToString
