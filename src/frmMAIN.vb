@@ -566,8 +566,6 @@ Public Class frmMAIN
     ''' </summary>
     Private Sub cmdShowVersions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdShowVersions.Click
 
-        Dim B As Boolean = True
-
         ' toggle the way the button is drawn (invert) and
         ' insure data is shown/hidden re versions in displayed
 
@@ -578,13 +576,10 @@ Public Class frmMAIN
             ' checked or turned on
             ' calculate the versions (if not done yet) and show them
 
-            Select Case B
-                Case True
-                    Cursor = Cursors.WaitCursor
-                    FindVersions()
-                    ShowData()
-                    Cursor = Cursors.Default
-            End Select
+            Cursor = Cursors.WaitCursor
+            FindVersions()
+            ShowData()
+            Cursor = Cursors.Default
 
         Else
 
@@ -624,8 +619,8 @@ Public Class frmMAIN
 
         'called when tool strip button is clicked.
 
-        Dim newAbt As New frmActivate
-        newAbt.ShowDialog(Me)
+        Dim newActivate As New frmActivate
+        newActivate.ShowDialog(Me)
 
     End Sub
 
@@ -750,9 +745,9 @@ Public Class frmMAIN
                     ' The extension without its dot, upper-cased: ".mp3" becomes "MP3".
                     sExtension = UCase(Mid(filInfo.Extension, 2))
 
-                    ' Only files whose extension appears in this space-separated list are parsed.
-                    ' Any other file is passed over without counting as a failure.
-                    If InStr(" AAC AIF AIFC AIFF AIFR AVI BIN DAT DIVX FLAC FLV GVI KAR KFN KMA KMF KMH KOK M4A M4P MID MOV MP2 MP2A MP3 MP4 MPG MPEG OGG OTS RA RAM ST3 VOB WAV WAVE WMA WMV ZIP ", " " & sExtension & " ") Then
+                    ' Only files whose extension appears in sSupportedExtensions are parsed. Any
+                    ' other file is passed over without counting as a failure.
+                    If InStr(" " & sSupportedExtensions & " ", " " & sExtension & " ") Then
 
                         'remove extension from sFileName
                         FileName = Mid(FileName, 1, FileName.Length - filInfo.Extension.Length)
@@ -765,7 +760,7 @@ Public Class frmMAIN
                             ' therefore fail. A file missing either title or artist is added to
                             ' BFL and the failure count but not to colBadFiles, so MoveBadFiles
                             ' leaves it in place.
-                            Case 2 'IDv3 (use current file's tags if MP3 otherwise bypass)
+                            Case TitleFormat.MP3_IDTag 'IDv3 (use current file's tags if MP3 otherwise bypass)
 
                                 If sExtension = "MP3" Then
                                     GetIDTag(filInfo.FullName)
@@ -783,7 +778,7 @@ Public Class frmMAIN
                             ' Format 7 takes only KMA files and skips other extensions silently.
                             ' The upper-cased file name becomes the disc value, and artist and
                             ' title are read from the file's bytes.
-                            Case 7 'KMA files
+                            Case TitleFormat.KMA_File 'KMA files
 
                                 If Not sExtension = "KMA" Then
                                     GoTo NEXTFILE
@@ -843,7 +838,7 @@ Public Class frmMAIN
 
                             ' Format 10 keeps the whole name as the title, with blank artist and
                             ' disc value.
-                            Case 10 ' Filename As Tracktitle (no chance to align for incongruencies in title so store entire name and pad)
+                            Case TitleFormat.TitleOnly ' Filename As Tracktitle (no chance to align for incongruencies in title so store entire name and pad)
 
                                 sTitle = FileName
                                 sArtist = ""
@@ -853,7 +848,7 @@ Public Class frmMAIN
                             ' the title. The folder above the scanned one gives the artist, and
                             ' the scanned folder gives the disc value. Example: "01 Song" inside
                             ' X\Y gives title "Song", artist "X", disc "Y".
-                            Case 11 'Foldername as Artist \ Filename as Song Title (subfolder represents artist name)
+                            Case TitleFormat.iTunes 'Foldername as Artist \ Filename as Song Title (subfolder represents artist name)
 
                                 sTitle = Mid(FileName, 4)
                                 sArtist = dirInfo.Parent.Name
@@ -873,7 +868,7 @@ Public Class frmMAIN
                                     ' "Song - Singer SC1234", scanning back from the
                                     ' second-to-last character finds the space before SC1234. That
                                     ' gives disc "SC1234" and leaves "Song - Singer".
-                                    Case 4 'Title Artist, 3rd Line Versions
+                                    Case TitleFormat.MP3G_Baltimore 'Title Artist, 3rd Line Versions
 
                                         X = Len(FileName) - 1
 
@@ -889,7 +884,7 @@ Public Class frmMAIN
                                     ' Formats 3 and 5: the text before the first " - " is the disc
                                     ' value. Example: for "SC1234 - A - B", L stops at 7, giving
                                     ' "SC1234" and leaving "A - B".
-                                    Case 3, 5 'TitleArtistLit1  /  TitleArtistLit4 are the same
+                                    Case TitleFormat.MP3G_Standard, TitleFormat.MP3G_DTA 'TitleArtistLit1  /  TitleArtistLit4 are the same
 
                                         CNT = Len(FileName) - 2
 
@@ -904,7 +899,7 @@ Public Class frmMAIN
 
                                     ' Format 6: the text after the last " - ", found by scanning
                                     ' back, is the disc value. "A - B - SC1234" leaves "A - B".
-                                    Case 6 'Artist - Title - Versions
+                                    Case TitleFormat.MP3G_ATD 'Artist - Title - Versions
 
                                         X = Len(FileName) - 2
 
@@ -920,7 +915,7 @@ Public Class frmMAIN
 
                                     ' Format 9 splits the same way as format 6. The two differ
                                     ' only in which side of the remaining delimiter is the title.
-                                    Case 9 'Deejay Format: Title - Artist - Versions
+                                    Case TitleFormat.MP3G_TAD 'Deejay Format: Title - Artist - Versions
 
                                         X = Len(FileName) - 2
                                         For L = X To 1 Step -1
@@ -934,7 +929,7 @@ Public Class frmMAIN
 
                                     ' Format 8: the first word is the disc value. "SC1234 Artist -
                                     ' Title" gives "SC1234" and leaves "Artist - Title".
-                                    Case 8 'first word (up to the first space) is the versions
+                                    Case TitleFormat.MP3G_D_AT 'first word (up to the first space) is the versions
 
                                         X = Len(FileName) - 1
                                         For L = 2 To X
@@ -966,7 +961,7 @@ Public Class frmMAIN
                                     ' 3, 6, 8 and any other value read it as Artist - Title.
                                     ' Example: "A - B" under format 1 gives title "A" and artist
                                     ' "B".
-                                    Case 1, 4, 5, 9 'Title - Artist
+                                    Case TitleFormat.MP3_TA, TitleFormat.MP3G_Baltimore, TitleFormat.MP3G_DTA, TitleFormat.MP3G_TAD 'Title - Artist
                                         sTitle = Trim(Mid(FileName, 1, L - 1))
                                         sArtist = Trim(Mid(FileName, L + 3))
 
@@ -1110,7 +1105,7 @@ TheEnd:
 
         Select Case My.Settings.ImportTitleFormat
 
-            Case 3, 5, 6, 9 'must have 2 instances of the delimiter " - "
+            Case TitleFormat.MP3G_Standard, TitleFormat.MP3G_DTA, TitleFormat.MP3G_ATD, TitleFormat.MP3G_TAD 'must have 2 instances of the delimiter " - "
 
                 CNT = 0
                 For CR = 1 To Len(FileName) - 3
@@ -1281,7 +1276,7 @@ TheEnd:
             Application.DoEvents()
 
             'sort dtFiles by Artist, Title, DiscID
-            Dim newDataRow() As DataRow = dtFiles.Select("", "Artist, Title, DiscID")
+            Dim sortedDataRows() As DataRow = dtFiles.Select("", "Artist, Title, DiscID")
 
 
             'create temp table
@@ -1293,7 +1288,7 @@ TheEnd:
             tempDataTable.BeginLoadData()
 
             'iterate through sorted data rows
-            For Each currentDataRow As DataRow In newDataRow
+            For Each currentDataRow As DataRow In sortedDataRows
                 'clear the versions column
                 currentDataRow("Versions") = ""
                 'Add data row to temp table
@@ -1509,8 +1504,8 @@ TheEnd:
 
         S = ""
 
-        Dim lStartCount As Integer = 0
-        Dim lEndCount As Integer = dtFiles.Rows.Count
+        Dim lRemovedCount As Integer = 0
+        Dim lRowCount As Integer = dtFiles.Rows.Count
 
         'reduce the amount of UI processing it has to do based on the deletions
         ugTitles.SuspendLayout()
@@ -1521,15 +1516,15 @@ TheEnd:
 
         dtFiles.BeginLoadData()
         ' Runs backward so removing a row does not move rows not yet checked. Progress is
-        ' lEndCount - X: with 10 rows it reads 1 at X = 9 and 10 at X = 0.
+        ' lRowCount - X: with 10 rows it reads 1 at X = 9 and 10 at X = 0.
         For X = dtFiles.Rows.Count - 1 To 0 Step -1
             S = dtFiles.Rows(X)(sSearchField)
             ' InStr returns a position, and any non-zero value counts as a match.
             If InStr(S, sSearchText, CompareMethod.Text) Then
                 dtFiles.RemoveFilesRow(dtFiles.Rows(X))
-                lStartCount += 1
+                lRemovedCount += 1
             End If
-            ProgressBar1.Value = lEndCount - X
+            ProgressBar1.Value = lRowCount - X
             Application.DoEvents()
             ' Cancelling stops the scan; rows already removed stay removed.
             If Cancelled Then Exit For
@@ -1549,7 +1544,7 @@ TheEnd:
 
         panelProgress.Hide()
 
-        MsgBox(lStartCount.ToString & " songs removed from list", MsgBoxStyle.Information, "Finished")
+        MsgBox(lRemovedCount.ToString & " songs removed from list", MsgBoxStyle.Information, "Finished")
 
     End Sub
     ''' <summary>

@@ -13,7 +13,7 @@ Module modMain
     'Supported file extensions. Anything not on this list we get rid of.
     Friend Const sSupportedExtensions As String = "AAC AIF AIFC AIFF AIFR AVI BIN DAT DIVX FLAC FLV GVI KAR KFN KMA KMF KMH KOK M4A M4P MID MOV MP2 MP2A MP3 MP4 MPG MPEG OGG OTS RA RAM ST3 VOB WAV WAVE WMA WMV ZIP"
 
-    'temp var used in loop to see if a file extension is supported
+    'shared text: the failed-file list handed to frmBadFiles, sort strings and loop values
     Friend S As String
 
     'dataset for files

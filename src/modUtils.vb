@@ -14,8 +14,7 @@ Module modUtils
         End Try
         Using response
             Dim reader As New System.IO.StreamReader(response.GetResponseStream)
-            Dim fcontent As String = reader.ReadToEnd
-            Return fcontent
+            Return reader.ReadToEnd
         End Using
     End Function
 
