@@ -65,7 +65,7 @@ Namespace com.pritetro
         End Function
         
         ''' <summary>
-        ''' Every operation sends the account name and KS_Password in the request body;
+        ''' Sends the account name and KS_Password in the request body;
         ''' TitleStartLetter names which part of the existing book is cleared.
         ''' </summary>
         Public Function ClearExistingSQLBookPart(ByVal SL_AccountName As String, ByVal KS_Password As String, ByVal TitleStartLetter As String) As Boolean
@@ -74,9 +74,8 @@ Namespace com.pritetro
             inValue.Body.SL_AccountName = SL_AccountName
             inValue.Body.KS_Password = KS_Password
             inValue.Body.TitleStartLetter = TitleStartLetter
-            ' The cast through the contract interface makes the call reach the Implements
-            ' overload, and from there the channel, rather than resolving against the
-            ' plain-parameter overload of the same name.
+            ' The call goes through the contract interface to the message-level overload,
+            ' and from there to the channel.
             Dim retVal As SongListGenerator.com.pritetro.ClearExistingSQLBookPartResponse = CType(Me,SongListGenerator.com.pritetro.WebServicesSoap).ClearExistingSQLBookPart(inValue)
             ' The server's Boolean outcome is returned as is; a False result does not raise an
             ' exception here.
@@ -98,7 +97,7 @@ Namespace com.pritetro
             inValue.Body = New SongListGenerator.com.pritetro.CustomerIDfromSLAccountNameRequestBody()
             inValue.Body.SL_AccountName = SL_AccountName
             inValue.Body.KS_Password = KS_Password
-            ' Goes through the interface cast for the same reason as the clear call.
+            ' Goes through the contract interface, as the clear call does.
             Dim retVal As SongListGenerator.com.pritetro.CustomerIDfromSLAccountNameResponse = CType(Me,SongListGenerator.com.pritetro.WebServicesSoap).CustomerIDfromSLAccountName(inValue)
             Return retVal.Body.CustomerIDfromSLAccountNameResult
         End Function
