@@ -5,14 +5,14 @@ Imports GrapeCity.ActiveReports.Document.Section
 Namespace GrapeCity.Viewer.Common.Model
 
     Public Enum TouchMode
-        Off = 0
-        [On] = 1
+        [False] = 0
+        [True] = 1
         Auto = 2
     End Enum
 
     Public Enum ViewType
         SinglePage = 0
-        TwoPages = 1
+        MultiPage = 1
         Continuous = 2
     End Enum
 

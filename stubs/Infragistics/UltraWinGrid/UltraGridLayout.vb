@@ -211,7 +211,7 @@ Namespace Infragistics.Win.UltraWinGrid
     End Enum
 
     Public Enum ViewStyle
-        [Default] = 0
+        MultiBand = 0
         SingleBand = 1
     End Enum
 
