@@ -73,7 +73,7 @@ Module PriteTro
     End Sub
 
     ''' <summary>
-    ''' Reads tuples (CustomerID,N'Title',N'Artist',N'DiscID) separated by commas and ended by a
+    ''' Reads tuples (CustomerID,N'Title',N'Artist',N'DiscID') separated by commas and ended by a
     ''' semicolon, a quote inside a text doubled. Answers "" or what is wrong and where.
     ''' </summary>
     Function ParseValues(Values As String, ID As Integer, Chunk As List(Of String())) As String
