@@ -380,8 +380,8 @@ Public Class arBook
         End If
         Select Case My.Settings.BookVisualStyle
             Case 0
-                ' Toner saver keeps every row white but still flips AlternateLine, so turning it
-                ' off mid-logic would not shift the pattern.
+                ' With toner saver on, every row takes the Else branch: white, and AlternateLine
+                ' stays True.
                 If AlternateLine = True And My.Settings.BookTonerSaver = False Then
                     Detail.BackColor = Color.FromArgb(255, My.Settings.GrayLevelLight, My.Settings.GrayLevelLight, My.Settings.GrayLevelLight)
                     AlternateLine = False
