@@ -340,7 +340,7 @@ Public Class arBook
                 Me.Fields("Versions").Value = AssembleVersionsColumn(Me.Fields("Versions").Value)
             End If
             ' Repeated titles are blanked only when sorting by title, where equal titles sit next
-            ' to each other; LastTitle keeps the first spelling of each run.
+            ' to each other; LastTitle keeps the title that starts each run; the match is exact.
             If My.Settings.BookSortByField = "Title" And My.Settings.BookSkipDupeTitles Then
                 If Me.Fields("Title").Value = LastTitle Then
                     Me.Fields("Title").Value = ""
