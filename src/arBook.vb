@@ -444,12 +444,12 @@ Public Class arBook
             If My.Settings.BookVersionsShowQtyOnLimitExceed = True Then
                 VString = VString & " "
                 ' Each version is counted as three characters, a two-character code plus a space;
-                ' "AB CD EF " is 9 characters, so i = 3.
-                Dim i As Integer = Int(Len(VString) / 3)
+                ' "AB CD EF " is 9 characters, so versionCount = 3.
+                Dim versionCount As Integer = Int(Len(VString) / 3)
                 ' Too many versions shows only the count; with limit 2 the result above is "3",
                 ' with limit 3 it is Mid of 8 characters, "AB CD EF".
-                If i > My.Settings.BookVersionsLimit Then
-                    Return i.ToString
+                If versionCount > My.Settings.BookVersionsLimit Then
+                    Return versionCount.ToString
                 Else
                     Return Mid(VString, 1, (My.Settings.BookVersionsLimit * 3) - 1)
                 End If
