@@ -24,7 +24,7 @@ Public Class frmReportViewer
 
 
     ''' <summary>
-    ''' Keeps panelProgress centred over the viewer area below the toolbar. The divisions give
+    ''' Keeps panelProgress centred in the whole client area, toolbar included. The divisions give
     ''' Doubles, and assigning them to Integer rounds: with Viewer1 at 710 by 436, ToolStrip1 25
     ''' high and the panel 365 by 151, Left is 355 - 182.5 = 172.5, stored as 172, and Top is 230.5
     ''' - 75.5 = 155.
