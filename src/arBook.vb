@@ -412,7 +412,7 @@ Public Class arBook
 
 #End Region
 
-#Region " Other Event Procedures "
+#Region " Versions Column Helpers "
     ''' <summary>
     ''' Preferred versions come first in setting order, then the rest in their original order; e.g.
     ''' preferred "CD AB" and record "AB EF CD" gives "CD AB EF".
