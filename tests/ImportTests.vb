@@ -20,7 +20,7 @@ Public Class ImportTests
     End Function
 
     ''' <summary>Runs Songs ▸ Import on folder in the given format; more sets further options.</summary>
-    Private Sub Import(folder As String, format As Integer, Optional more As Action(Of frmImportTitles) = Nothing)
+    Private Sub Import(folder As String, format As TitleFormat, Optional more As Action(Of frmImportTitles) = Nothing)
         WhenShown("frmImportTitles", Sub(f)
                                          Dim d = CType(f, frmImportTitles)
                                          d.lblPath.Text = folder
@@ -56,7 +56,7 @@ Public Class ImportTests
                             "SC9 - notes - list.txt", "Queen Bicycle.wma", Path.Combine("sub", "sc1003 - mcfly - all about you.kar"))
         Dim f = ShowMain()
         AnswerMsgBox("No")
-        Import(dir, 3)
+        Import(dir, TitleFormat.MP3G_Standard)
 
         Assert.Equal({"ABBA|Waterloo|CB2002|", "Abba|Waterloo|SC1001|CB SC", "McFly|All About You|SC1003|SC"}, Rows())
         Assert.Equal("3", f.lblTotal.Text)
@@ -76,11 +76,11 @@ Public Class ImportTests
         ShowMain()
 
         AnswerMsgBox("No")
-        Import(dir, 2)
+        Import(dir, TitleFormat.MP3_IDTag)
         Assert.Equal({"ABBA|Dancing Queen|SC8001|SC"}, Rows())
         Assert.Contains("3 files failed", Messages.Single())
 
-        Import(dir, 7, Sub(d) d.cbClearCurrentList.Checked = False)
+        Import(dir, TitleFormat.KMA_File, Sub(d) d.cbClearCurrentList.Checked = False)
         Assert.Equal({"ABBA|Dancing Queen|SC8001|SC", "Queen|Bicycle Race|KX100|KX"}, Rows())
     End Sub
 
@@ -90,7 +90,7 @@ Public Class ImportTests
         WriteMp3(Path.Combine(dir, "a.mp3"), "Waterloo", "ABBA", "SC1")
         WriteMp3(Path.Combine(dir, "b.mp3"), "Bicycle Race", "Queen")
         ShowMain()
-        Import(dir, 2)
+        Import(dir, TitleFormat.MP3_IDTag)
         Assert.Equal({"ABBA|Waterloo|SC1|SC", "Queen|Bicycle Race||DJ"}, Rows())
     End Sub
 
@@ -108,7 +108,7 @@ Public Class ImportTests
                                      AnswerMsgBox("OK")
                                      ClickButton(b, "Move Files")
                                  End Sub)
-        Import(dir, 0)
+        Import(dir, TitleFormat.MP3_Standard)
 
         Assert.Equal({Path.Combine(dir, "badname.mp3"), Path.Combine(dir, "worse.kar")}, listed.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(s) s))
         Assert.Equal({"badname.cdg", "badname.mp3", "worse.kar"}, Directory.GetFiles(dest).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(s) s))
@@ -144,30 +144,30 @@ Public Class ImportTests
         File.SetLastWriteTime(Path.Combine(dir, "Abba - SOS.mp3"), New Date(2005, 1, 1))
         ShowMain()
 
-        Import(dir, 0, Sub(d)
-                           d.rbFilter.Checked = True : d.cboField.SelectedItem = "Artist" : d.txtFilterText.Text = " abba "
-                           d.cbExcludeFilter.Checked = True : d.txtExcludeFilterText.Text = "WVOCAL"
-                       End Sub)
+        Import(dir, TitleFormat.MP3_Standard, Sub(d)
+                                                  d.rbFilter.Checked = True : d.cboField.SelectedItem = "Artist" : d.txtFilterText.Text = " abba "
+                                                  d.cbExcludeFilter.Checked = True : d.txtExcludeFilterText.Text = "WVOCAL"
+                                              End Sub)
         Assert.Equal({"Abba|SOS|", "ABBA|Waterloo|"}, Rows().Select(Function(r) r.Substring(0, r.LastIndexOf("|"))))
 
-        Import(dir, 0, Sub(d)
-                           d.rbDateFilter.Checked = True : d.dtpDate.Value = New Date(2010, 1, 1)
-                           d.cbExcludeFilter.Checked = False
-                       End Sub)
+        Import(dir, TitleFormat.MP3_Standard, Sub(d)
+                                                  d.rbDateFilter.Checked = True : d.dtpDate.Value = New Date(2010, 1, 1)
+                                                  d.cbExcludeFilter.Checked = False
+                                              End Sub)
         Assert.Equal(3, dtFiles.Rows.Count)
         Assert.DoesNotContain(Rows(), Function(r) r.Contains("SOS"))
     End Sub
 
     <Theory>
-    <InlineData(0, "ABBA - Waterloo.mp3", "ABBA|Waterloo|")>
-    <InlineData(1, "Waterloo - ABBA.mp3", "ABBA|Waterloo|")>
-    <InlineData(4, "Waterloo - ABBA sc1001.mp3", "ABBA|Waterloo|SC1001")>
-    <InlineData(5, "SC1001 - Waterloo - ABBA.mp3", "ABBA|Waterloo|SC1001")>
-    <InlineData(6, "ABBA - Waterloo - SC1001.mp3", "ABBA|Waterloo|SC1001")>
-    <InlineData(8, "SC1001 ABBA - Waterloo.mp3", "ABBA|Waterloo|SC1001")>
-    <InlineData(9, "Waterloo - ABBA - SC1001.mp3", "ABBA|Waterloo|SC1001")>
-    <InlineData(10, "Waterloo - Live.mp3", "|Waterloo - Live|")>
-    <InlineData(11, "ABBA\Gold\01 Waterloo.mp3", "ABBA|Waterloo|Gold")>
+    <InlineData(TitleFormat.MP3_Standard, "ABBA - Waterloo.mp3", "ABBA|Waterloo|")>
+    <InlineData(TitleFormat.MP3_TA, "Waterloo - ABBA.mp3", "ABBA|Waterloo|")>
+    <InlineData(TitleFormat.MP3G_Baltimore, "Waterloo - ABBA sc1001.mp3", "ABBA|Waterloo|SC1001")>
+    <InlineData(TitleFormat.MP3G_DTA, "SC1001 - Waterloo - ABBA.mp3", "ABBA|Waterloo|SC1001")>
+    <InlineData(TitleFormat.MP3G_ATD, "ABBA - Waterloo - SC1001.mp3", "ABBA|Waterloo|SC1001")>
+    <InlineData(TitleFormat.MP3G_D_AT, "SC1001 ABBA - Waterloo.mp3", "ABBA|Waterloo|SC1001")>
+    <InlineData(TitleFormat.MP3G_TAD, "Waterloo - ABBA - SC1001.mp3", "ABBA|Waterloo|SC1001")>
+    <InlineData(TitleFormat.TitleOnly, "Waterloo - Live.mp3", "|Waterloo - Live|")>
+    <InlineData(TitleFormat.iTunes, "ABBA\Gold\01 Waterloo.mp3", "ABBA|Waterloo|Gold")>
     Public Sub EachFormatSplitsTheName(format As Integer, name As String, expected As String)
         name = name.Replace("\", Path.DirectorySeparatorChar)
         Dim dir = MakeFiles(TempDir(), name)
@@ -179,11 +179,11 @@ Public Class ImportTests
     <Fact>
     Public Sub FormatCheckCountsDelimitersAndAutoCapitalizeTitleCases()
         Dim f = ShowMain()
-        Dim check = Function(format As Integer, name As String)
+        Dim check = Function(format As TitleFormat, name As String)
                         My.Settings.ImportTitleFormat = format
                         Return CBool(GetType(frmMAIN).GetMethod("FormatCheck", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {name}))
                     End Function
-        Assert.Equal({True, False, False, True, False}, {check(0, "A - B"), check(0, "A - B - C"), check(1, "A-B"), check(6, "A - B - C"), check(9, "A - B")})
+        Assert.Equal({True, False, False, True, False}, {check(TitleFormat.MP3_Standard, "A - B"), check(TitleFormat.MP3_Standard, "A - B - C"), check(TitleFormat.MP3_TA, "A-B"), check(TitleFormat.MP3G_ATD, "A - B - C"), check(TitleFormat.MP3G_TAD, "A - B")})
 
         Dim args = New Object() {"mcdonald's farm (live)-x.y_z ABC"}
         GetType(frmMAIN).GetMethod("AutoCapitalize", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
