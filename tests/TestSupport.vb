@@ -91,8 +91,7 @@ Public Module TestSupport
 
     ''' <summary>Clicks the button of f whose text, ampersands dropped, is text.</summary>
     Public Sub ClickButton(f As Control, text As String)
-        Dim b = AllControls(f).OfType(Of Button).First(Function(c) c.Text.Replace("&", "") = text)
-        b.PerformClick()
+        AllControls(f).OfType(Of Button).First(Function(c) c.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
     Private Function AllControls(c As Control) As IEnumerable(Of Control)
