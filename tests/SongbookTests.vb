@@ -113,23 +113,22 @@ Public Class SongbookTests
     <Fact>
     Public Sub AssembleVersionsColumnOrdersAndLimits()
         Prepare()
-        Dim st = SongListGenerator.My.MySettings.Default
-        st.BookFontSize = 9
-        st.BookArtistFontSize = 9
-        st.BookUseUniqueSongs = True
-        st.BookVersionsUsePreferred = True
-        st.BookVersionsPreferred = "ZM SC"
+        My.Settings.BookFontSize = 9
+        My.Settings.BookArtistFontSize = 9
+        My.Settings.BookUseUniqueSongs = True
+        My.Settings.BookVersionsUsePreferred = True
+        My.Settings.BookVersionsPreferred = "ZM SC"
         Dim book As New arBook()
         Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
         GetType(arBook).GetMethod("arSong_ReportStart", flags).Invoke(book, {book, EventArgs.Empty})
         Dim assemble = Function(v As String) CStr(GetType(arBook).GetMethod("AssembleVersionsColumn", flags).Invoke(book, {v}))
 
-        st.BookVersionsLimited = False
+        My.Settings.BookVersionsLimited = False
         Assert.Equal("ZM SC DK LG", assemble("DK LG SC ZM"))
-        st.BookVersionsLimited = True
-        st.BookVersionsLimit = 2
+        My.Settings.BookVersionsLimited = True
+        My.Settings.BookVersionsLimit = 2
         Assert.Equal("SC DK", assemble("DK SC LG"))
-        st.BookVersionsShowQtyOnLimitExceed = True
+        My.Settings.BookVersionsShowQtyOnLimitExceed = True
         Assert.Equal("3", assemble("DK SC LG"))
         Assert.Equal("SC DK", assemble("DK SC").Trim())
     End Sub
