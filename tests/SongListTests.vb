@@ -1,5 +1,5 @@
 ''' <summary>
-''' The song-list jobs of the main window: open, save, sort, add, remove, delete and versions.
+''' The song-list commands of the main window: open, save, sort, add, remove, delete and versions.
 ''' </summary>
 Public Class SongListTests
     Implements IDisposable

@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Drives the program's real forms from a test: starts the main window as the program does, and
-''' answers the modal dialogs and message boxes that a job opens, in the order they were armed.
+''' answers the modal dialogs and message boxes that a command opens, in the order they were armed.
 ''' </summary>
 Public Module TestSupport
 
