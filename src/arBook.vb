@@ -35,7 +35,7 @@ Public Class arBook
 #Region " SECTION REPORT SECTION "
 
 #Region " Report Events Section "
-    Private Sub arSong_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub arBook_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.Custom
         Dim sPref() As String
         ' The preferred list is only needed when AssembleVersionsColumn will run, which FetchData

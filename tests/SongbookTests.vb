@@ -120,7 +120,7 @@ Public Class SongbookTests
         My.Settings.BookVersionsPreferred = "ZM SC"
         Dim book As New arBook()
         Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
-        GetType(arBook).GetMethod("arSong_ReportStart", flags).Invoke(book, {book, EventArgs.Empty})
+        GetType(arBook).GetMethod("arBook_ReportStart", flags).Invoke(book, {book, EventArgs.Empty})
         Dim assemble = Function(v As String) CStr(GetType(arBook).GetMethod("AssembleVersionsColumn", flags).Invoke(book, {v}))
 
         My.Settings.BookVersionsLimited = False
